@@ -1,0 +1,115 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class FrmFolder
+    Inherits System.Windows.Forms.Form
+
+    'Form 重写 Dispose，以清理组件列表。
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Windows 窗体设计器所必需的
+    Private components As System.ComponentModel.IContainer
+
+    '注意: 以下过程是 Windows 窗体设计器所必需的
+    '可以使用 Windows 窗体设计器修改它。  
+    '不要使用代码编辑器修改它。
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.label1 = New System.Windows.Forms.Label()
+        Me.btnSelectFolder = New System.Windows.Forms.Button()
+        Me.txtFolder = New System.Windows.Forms.TextBox()
+        Me.chkSubFolder = New System.Windows.Forms.CheckBox()
+        Me.Button1 = New System.Windows.Forms.Button()
+        Me.Button2 = New System.Windows.Forms.Button()
+        Me.FolderBrowserDialog1 = New System.Windows.Forms.FolderBrowserDialog()
+        Me.SuspendLayout()
+        '
+        'label1
+        '
+        Me.label1.AutoSize = True
+        Me.label1.Location = New System.Drawing.Point(21, 16)
+        Me.label1.Name = "label1"
+        Me.label1.Size = New System.Drawing.Size(101, 12)
+        Me.label1.TabIndex = 9
+        Me.label1.Text = "目录（文件夹）："
+        '
+        'btnSelectFolder
+        '
+        Me.btnSelectFolder.Location = New System.Drawing.Point(407, 35)
+        Me.btnSelectFolder.Name = "btnSelectFolder"
+        Me.btnSelectFolder.Size = New System.Drawing.Size(57, 23)
+        Me.btnSelectFolder.TabIndex = 8
+        Me.btnSelectFolder.Text = "选择"
+        Me.btnSelectFolder.UseVisualStyleBackColor = True
+        '
+        'txtFolder
+        '
+        Me.txtFolder.Location = New System.Drawing.Point(30, 37)
+        Me.txtFolder.Name = "txtFolder"
+        Me.txtFolder.Size = New System.Drawing.Size(371, 21)
+        Me.txtFolder.TabIndex = 7
+        '
+        'chkSubFolder
+        '
+        Me.chkSubFolder.AutoSize = True
+        Me.chkSubFolder.Location = New System.Drawing.Point(30, 64)
+        Me.chkSubFolder.Name = "chkSubFolder"
+        Me.chkSubFolder.Size = New System.Drawing.Size(144, 16)
+        Me.chkSubFolder.TabIndex = 10
+        Me.chkSubFolder.Text = "包括下级子目录下文件"
+        Me.chkSubFolder.UseVisualStyleBackColor = True
+        '
+        'Button1
+        '
+        Me.Button1.Location = New System.Drawing.Point(157, 127)
+        Me.Button1.Name = "Button1"
+        Me.Button1.Size = New System.Drawing.Size(75, 23)
+        Me.Button1.TabIndex = 5
+        Me.Button1.Text = "取消"
+        Me.Button1.UseVisualStyleBackColor = True
+        '
+        'Button2
+        '
+        Me.Button2.Location = New System.Drawing.Point(326, 127)
+        Me.Button2.Name = "Button2"
+        Me.Button2.Size = New System.Drawing.Size(75, 23)
+        Me.Button2.TabIndex = 6
+        Me.Button2.Text = "确定"
+        Me.Button2.UseVisualStyleBackColor = True
+        '
+        'FrmFolder
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(513, 160)
+        Me.Controls.Add(Me.chkSubFolder)
+        Me.Controls.Add(Me.label1)
+        Me.Controls.Add(Me.btnSelectFolder)
+        Me.Controls.Add(Me.txtFolder)
+        Me.Controls.Add(Me.Button2)
+        Me.Controls.Add(Me.Button1)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "FrmFolder"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.Text = "添加目录（文件夹）下的所有文件："
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Private WithEvents label1 As System.Windows.Forms.Label
+    Private WithEvents btnSelectFolder As System.Windows.Forms.Button
+    Private WithEvents txtFolder As System.Windows.Forms.TextBox
+    Private WithEvents chkSubFolder As System.Windows.Forms.CheckBox
+    Private WithEvents Button1 As System.Windows.Forms.Button
+    Private WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents FolderBrowserDialog1 As System.Windows.Forms.FolderBrowserDialog
+End Class
