@@ -649,7 +649,7 @@ Public Class Form1
 
     Private Sub lnkHelp1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkHelp1.LinkClicked
         e.Link.Visited = True
-        System.Diagnostics.Process.Start("http://www.splittool.example/soft")
+        OpenUrl("http://www.splittool.example/soft")
     End Sub
 
 

@@ -170,4 +170,15 @@ Module Module1
         Return strRet
     End Function
 
+    ''' <summary>
+    ''' Opens a web page: on Windows through the shell, elsewhere through the desktop's xdg-open.
+    ''' </summary>
+    Public Sub OpenUrl(url As String)
+        If Environment.OSVersion.Platform = PlatformID.Win32NT Then
+            System.Diagnostics.Process.Start(url)
+        Else
+            System.Diagnostics.Process.Start(New System.Diagnostics.ProcessStartInfo("xdg-open", """" & url & """") With {.UseShellExecute = False})
+        End If
+    End Sub
+
 End Module

@@ -10,7 +10,7 @@ Public Class frmReg
     ''' vendor page.
     ''' </summary>
     Private Sub frmReg_FormClosed(sender As System.Object, e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-        If Not IsRegVersion Then System.Diagnostics.Process.Start("http://www.vendor-site.example/soft")
+        If Not IsRegVersion Then OpenUrl("http://www.vendor-site.example/soft")
     End Sub
 
     Private Sub frmReg_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
@@ -52,6 +52,6 @@ Public Class frmReg
             MsgBox("没有链接地址！", MsgBoxStyle.Information, Me.Text)
             Return
         End If
-        System.Diagnostics.Process.Start(target)
+        OpenUrl(target)
     End Sub
 End Class
