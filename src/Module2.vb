@@ -222,6 +222,7 @@ Module Module2
                     Directory.CreateDirectory(lastDirName)
                 End If
                 WriteSplitFile(StrOutputFile, TxtFileType, lineHead, content)
+                iCurrentFileIndex = iCurrentFileIndex + 1
             End If
             If iNameRule = 4 Then
                 If File.Exists(StrOutputFile) Then
@@ -369,7 +370,7 @@ Module Module2
             End If
         End If
 
-        Return copyNumber - 1
+        Return If(lineNumber = 1, copyNumber - 1, copyNumber)
     End Function
     ''' <summary>
     ''' 按指定文件份数来拆分文件
@@ -469,7 +470,7 @@ Module Module2
                     Directory.CreateDirectory(dirName)
                 End If
                 While File.Exists(StrOutputFile)
-                    StrOutputFile = Path.Combine(OutFolder, StrNewFloder, Replace(StrOutputFile, file_extension, "(2)" & file_extension))
+                    StrOutputFile = Path.Combine(OutFolder, StrNewFloder, Replace(Path.GetFileName(StrOutputFile), file_extension, "(2)" & file_extension))
                 End While
                 outStream = New FileStream(StrOutputFile, FileMode.Create)
                 writer = New StreamWriter(outStream, TxtFileType)
@@ -503,7 +504,7 @@ Module Module2
             End If
         End If
 
-        Return copyNumber - 1
+        Return If(m = 1, copyNumber - 1, copyNumber)
     End Function
 
 
@@ -639,6 +640,7 @@ Module Module2
                         Directory.CreateDirectory(dirName)
                     End If
                     fileDict(key) = New StreamWriter(filePath, False, TxtFileType)
+                    fileDict(key).Write(header)
                     If iNameRule = 4 Then
                         StrFiles.Add(filePath)
                     End If
