@@ -35,7 +35,7 @@ Module Module2
             tv = System.Text.Encoding.UTF8
         ElseIf fileData1.Length > 2 AndAlso fileData1(0) = &HFE AndAlso fileData1(1) = &HFF AndAlso fileData1(2) = &H0 Then
             tv = System.Text.Encoding.BigEndianUnicode
-        ElseIf fileData1.Length > 2 AndAlso fileData1(0) = &HFF AndAlso fileData1(1) = &HFE AndAlso fileData1(2) = &H41 Then
+        ElseIf fileData1.Length > 2 AndAlso fileData1(0) = &HFF AndAlso fileData1(1) = &HFE Then
             tv = System.Text.Encoding.Unicode
         ElseIf IsFileUTF8Encoded(fileData1) Then
             tv = System.Text.Encoding.UTF8

@@ -50,18 +50,29 @@ Module Ui
     Function Answering(action As Action, Optional answer As Action(Of Form) = Nothing) As List(Of String)
         Dim texts As New List(Of String)
         Dim busy As New HashSet(Of Form)
+        Dim failure As Exception = Nothing
         Using t As New System.Windows.Forms.Timer() With {.Interval = 50}
+            ' The answer is posted, not run in the tick, so the timer can answer the boxes it opens.
             AddHandler t.Tick, Sub()
                                    Dim box As Form = Application.OpenForms(Application.OpenForms.Count - 1)
                                    If Not box.Modal OrElse Not busy.Add(box) Then Return
                                    Dim message As FieldInfo = box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                                    texts.Add(If(message Is Nothing, box.Text, CStr(message.GetValue(box))))
-                                   If answer Is Nothing Then box.Close() Else answer(box)
-                                   busy.Remove(box)
+                                   box.BeginInvoke(New Action(Sub()
+                                                                  Try
+                                                                      If answer Is Nothing Then box.Close() Else answer(box)
+                                                                  Catch ex As Exception
+                                                                      failure = ex
+                                                                      box.Close()
+                                                                  Finally
+                                                                      busy.Remove(box)
+                                                                  End Try
+                                                              End Sub))
                                End Sub
             t.Start()
             action()
         End Using
+        If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
         Return texts
     End Function
 
