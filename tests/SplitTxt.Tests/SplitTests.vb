@@ -89,4 +89,126 @@ Public Class SplitTests
         Assert.Equal({"ID,NAME", "AA,1", "AA,3"}, File.ReadAllLines(Path.Combine(out, "k_1.txt")))
         Assert.Equal({"ID,NAME", "CC,4"}, File.ReadAllLines(Path.Combine(out, "k_3.txt")))
     End Sub
+
+    <Fact>
+    Sub FileListAddsChosenAndDroppedTextFilesOnceAndRemovesThem()
+        Dim a = Source("a.txt", 1), b = Source("b.txt", 1), c = Source("c.csv", 1), d = Source("d.doc", 1)
+        WithMain(Sub(f)
+                     Dim pick = Sub(box As Form) Choose(box, """" & a & """ """ & b & """")
+                     Answering(Sub() f.BtnSplitAddFile.PerformClick(), pick)
+                     Answering(Sub() f.BtnSplitAddFile.PerformClick(), pick)
+                     Assert.Empty(Drop(f.ListBox1, c, d))
+                     Assert.Equal({"文件已经存在于列表中！"}, Drop(f.ListBox1, a))
+                     Assert.Equal({a, b, c}, f.ListBox1.Items.Cast(Of String)())
+                     f.ListBox1.SelectedIndex = 1
+                     f.BtnSplitRemoveFile.PerformClick()
+                     Assert.Equal({a, c}, f.ListBox1.Items.Cast(Of String)())
+                     f.BtnSplitRemoveAllFiles.PerformClick()
+                     Assert.Empty(f.ListBox1.Items)
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Sub SplitBySizeInKBOrMBRepeatsTheHeaderAndGivesALongLineAPartOfItsOwn()
+        Dim sizes As String = Path.Combine(dir, "s.txt"), kb = Path.Combine(dir, "kb"), mb = Path.Combine(dir, "mb")
+        IO.File.WriteAllLines(sizes, {"HEAD", New String("x"c, 600), New String("y"c, 300), New String("z"c, 2000), "end"})
+        WithMain(Sub(f)
+                     f.txtSplitMaxSize.Text = "1"
+                     f.txtHeader.Text = "1"
+                     f.ChkOutSubFolder.Checked = False
+                     f.CmbSplitSizeUnit.SelectedIndex = 0
+                     Split(f, f.RbSplitByFileSize, f.RbSplitNewFileName1, kb, sizes)
+                     f.CmbSplitSizeUnit.SelectedIndex = 1
+                     Split(f, f.RbSplitByFileSize, f.RbSplitNewFileName1, mb, sizes)
+                 End Sub)
+        Assert.Equal({"s_1.txt", "s_2.txt", "s_3.txt"}, Outputs(kb))
+        Assert.Equal({"HEAD", New String("x"c, 600), New String("y"c, 300)}, File.ReadAllLines(Path.Combine(kb, "s_1.txt")))
+        Assert.Equal({"HEAD", New String("z"c, 2000)}, File.ReadAllLines(Path.Combine(kb, "s_2.txt")))
+        Assert.Equal({"s_1.txt"}, Outputs(mb))
+    End Sub
+
+    <Fact>
+    Sub SubfolderPerSourceFileRestartsTheNumbers()
+        Dim a = Source("a.txt", 3), b = Source("b.txt", 1), out = Path.Combine(dir, "out")
+        WithMain(Sub(f)
+                     f.txtSplitLinesCount.Text = "2"
+                     f.txtHeader.Text = "0"
+                     f.ChkOutSubFolder.Checked = True
+                     Split(f, f.RbSplitByLinesCount, f.RbSplitNewFileName2, out, a, b)
+                 End Sub)
+        Assert.Equal({"1.txt", "2.txt"}, Outputs(Path.Combine(out, "a")))
+        Assert.Equal({"b1"}, File.ReadAllLines(Path.Combine(out, "b", "1.txt")).Skip(1))
+    End Sub
+
+    <Fact>
+    Sub ZeroPaddedNamesTakeTheDigitsFromTheCombo()
+        Dim a = Source("a.txt", 2), b = Source("b.txt", 1), out = Path.Combine(dir, "out")
+        WithMain(Sub(f)
+                     f.CmbRbSplitNewFileName3.SelectedIndex = 1
+                     Assert.Equal("位格式化数字序号，如001.txt", f.lblRbSplitNewFileName3.Text)
+                     f.txtSplitLinesCount.Text = "1"
+                     f.txtHeader.Text = "1"
+                     f.ChkOutSubFolder.Checked = False
+                     Split(f, f.RbSplitByLinesCount, f.RbSplitNewFileName3, out, a, b)
+                 End Sub)
+        Assert.Equal({"001.txt", "002.txt", "003.txt"}, Outputs(out))
+    End Sub
+
+    <Fact>
+    Sub ContentNamesTakeTheFirstCharactersOfEachNewFile()
+        Dim named As String = Path.Combine(dir, "c.txt"), out = Path.Combine(dir, "out")
+        IO.File.WriteAllLines(named, {"AB1", "AB2", "CD3"})
+        WithMain(Sub(f)
+                     f.txtSplitLinesCount.Text = "1"
+                     f.txtHeader.Text = "0"
+                     f.ChkOutSubFolder.Checked = False
+                     f.txtSplitNewFileName4.Text = ""
+                     Assert.Equal({"请输入正确的长度值！"}, Split(f, f.RbSplitByLinesCount, f.RbSplitNewFileName4, out, named))
+                     f.txtSplitNewFileName4.Text = "2"
+                     f.ListBox1.Items.Clear()
+                     Split(f, f.RbSplitByLinesCount, f.RbSplitNewFileName4, out, named)
+                 End Sub)
+        Assert.Equal({"AB(2).txt", "AB.txt", "CD.txt"}, Outputs(out))
+        Assert.Equal({"AB2"}, File.ReadAllLines(Path.Combine(out, "AB(2).txt")))
+    End Sub
+
+    <Fact>
+    Sub OutputFolderIsChosenOrTypedAndCreatedWhenMissing()
+        Dim a = Source("a.txt", 1), chosen = Path.Combine(dir, "chosen"), typed = Path.Combine(dir, "typed", "new")
+        Directory.CreateDirectory(chosen)
+        WithMain(Sub(f)
+                     f.FolderBrowserDialog1.SelectedPath = chosen
+                     Answering(Sub() f.BtnSelectSplitOutFolder.PerformClick(), Sub(box) CType(box.AcceptButton, Button).PerformClick())
+                     Assert.Equal(chosen & "\", f.txtSplitOutFolder.Text)
+                     f.txtHeader.Text = "0"
+                     f.txtSplitLinesCount.Text = "10"
+                     f.ChkOutSubFolder.Checked = False
+                     Split(f, f.RbSplitByLinesCount, f.RbSplitNewFileName1, f.txtSplitOutFolder.Text, a)
+                     f.ListBox1.Items.Clear()
+                     Split(f, f.RbSplitByLinesCount, f.RbSplitNewFileName1, typed, a)
+                     Assert.Equal(typed, f.txtSplitOutFolder.Text)
+                 End Sub)
+        Assert.Equal({"a_1.txt"}, Outputs(chosen))
+        Assert.Equal({"a_1.txt"}, Outputs(typed))
+    End Sub
+
+    <Fact>
+    Sub BadInputIsRefusedWithAMessageAndNothingIsWritten()
+        Dim a = Source("a.txt", 3), out = Path.Combine(dir, "out")
+        WithMain(Sub(f)
+                     f.ListBox1.Items.Clear()
+                     f.txtSplitOutFolder.Text = out
+                     Assert.Equal({"没有待处理文件！"}, Answering(Sub() f.BtnRun.PerformClick()))
+                     Assert.Equal({"请输入输出目录！", "Browse For Folder"}, Split(f, f.RbSplitByFileSize, f.RbSplitNewFileName1, " ", a))
+                     f.txtSplitMaxSize.Text = "0"
+                     Assert.Equal({"请输入正确的文件大小！"}, Split(f, f.RbSplitByFileSize, f.RbSplitNewFileName1, out))
+                     f.txtSplitLinesCount.Text = "x"
+                     Assert.Equal({"请输入正确的行数！"}, Split(f, f.RbSplitByLinesCount, f.RbSplitNewFileName1, out))
+                     f.txtSplitFileCount.Text = ""
+                     Assert.Equal({"请输入正确的行数！"}, Split(f, f.RbSplitByFilesCount, f.RbSplitNewFileName1, out))
+                     f.txtSplitColumn1.Text = "0"
+                     Assert.Equal({"请输入正确的序号！"}, Split(f, f.RbSplitByColumn, f.RbSplitNewFileName1, out))
+                 End Sub)
+        Assert.Empty(Directory.GetFiles(out))
+    End Sub
 End Class

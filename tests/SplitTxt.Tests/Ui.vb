@@ -127,6 +127,10 @@ Module Ui
         Return dir
     End Function
 
+    Sub ForgetUrls()
+        IO.File.Delete(Environment.GetEnvironmentVariable("SPLITTXT_URL_LOG"))
+    End Sub
+
     ''' <summary>The web pages opened so far through the xdg-open stand-in, once the newest is expected in.</summary>
     Function OpenedUrls(expected As String) As String()
         Dim log As String = Environment.GetEnvironmentVariable("SPLITTXT_URL_LOG")
