@@ -14,7 +14,7 @@ Public Class MergeTests
         Return f.ListBox2.Items.Cast(Of String)().ToArray()
     End Function
 
-    ''' <summary>添加文件夹: types folder into FrmFolder and presses 确定, then closes it if it stayed open.</summary>
+    ''' <summary>添加文件夹: types folder into FrmFolder and presses 确定, then 取消 if it stayed open.</summary>
     Private Function AddFolder(f As SplitTxt.Form1, folder As String, subfolders As Boolean) As List(Of String)
         Return Answering(Sub() f.BtnUniteAddFolderFiles.PerformClick(),
                          Sub(box)
@@ -22,8 +22,11 @@ Public Class MergeTests
                                  Find(Of TextBox)(box, "txtFolder").Text = folder
                                  Find(Of CheckBox)(box, "chkSubFolder").Checked = subfolders
                                  Find(Of Button)(box, "Button2").PerformClick()
+                                 ' A refused folder leaves the dialog open: 取消 closes it.
+                                 If box.DialogResult = DialogResult.None Then Find(Of Button)(box, "Button1").PerformClick()
+                             Else
+                                 box.Close()
                              End If
-                             If box.Visible Then box.Close()
                          End Sub)
     End Function
 
@@ -72,6 +75,7 @@ Public Class MergeTests
                      Assert.Equal(target, f.txtUniteOutFile.Text)
                      For Each mode In {f.RbUnite1, f.RbUnite2}
                          mode.Checked = True
+                         Assert.Equal(mode Is f.RbUnite1, f.txtUniteInsertLineCount.Enabled)
                          Assert.Equal({"未注册版本一次最多只能合并2个文件！", "1个文件合并完成！"}, Answering(Sub() f.BtnRun.PerformClick()))
                          ' The output encoding follows the UTF-16 source; no source text follows its BOM.
                          Assert.Equal({&HFF, &HFE}, File.ReadAllBytes(target).Select(Function(x) CInt(x)))

@@ -144,6 +144,12 @@ Public Class SplitTests
     Sub ZeroPaddedNamesTakeTheDigitsFromTheCombo()
         Dim a = Source("a.txt", 2), b = Source("b.txt", 1), out = Path.Combine(dir, "out")
         WithMain(Sub(f)
+                     f.RbSplitNewFileName1.Checked = True
+                     Raise(f.lblRbSplitNewFileName3, "OnClick", EventArgs.Empty)
+                     Assert.True(f.RbSplitNewFileName3.Checked)
+                     f.RbSplitNewFileName1.Checked = True
+                     Raise(f.CmbRbSplitNewFileName3, "OnClick", EventArgs.Empty)
+                     Assert.True(f.RbSplitNewFileName3.Checked)
                      f.CmbRbSplitNewFileName3.SelectedIndex = 1
                      Assert.Equal("位格式化数字序号，如001.txt", f.lblRbSplitNewFileName3.Text)
                      f.txtSplitLinesCount.Text = "1"

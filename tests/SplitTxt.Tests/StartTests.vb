@@ -44,6 +44,7 @@ Public Class StartTests
                  End Sub)
         WithMain(Sub(f)
                      Assert.True(f.RbSplitByColumn.Checked)
+                     Assert.Equal({True, True, False, False, False}, {f.txtSplitColumn1.Enabled, f.txtSplitColumn2.Enabled, f.txtSplitMaxSize.Enabled, f.txtSplitLinesCount.Enabled, f.txtSplitFileCount.Enabled})
                      Assert.Equal("KB", f.CmbSplitSizeUnit.Text)
                      Assert.Equal({"2", "50", "7", "4", "12"}, {f.txtHeader.Text, f.txtSplitLinesCount.Text, f.txtSplitMaxSize.Text, f.txtSplitFileCount.Text, f.txtSplitNewFileName4.Text})
                      Assert.True(f.RbSplitNewFileName3.Checked)

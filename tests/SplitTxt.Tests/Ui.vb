@@ -116,8 +116,12 @@ Module Ui
         Raise(link, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(link.Links(0)))
     End Sub
 
+    ''' <summary>Drags files over list and drops them there when the list takes them as a copy.</summary>
     Function Drop(list As ListBox, ParamArray files As String()) As List(Of String)
-        Return Answering(Sub() Raise(list, "OnDragDrop", New DragEventArgs(New DataObject(DataFormats.FileDrop, files), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)))
+        Dim drag As New DragEventArgs(New DataObject(DataFormats.FileDrop, files), 0, 0, 0, DragDropEffects.All, DragDropEffects.None)
+        Raise(list, "OnDragEnter", drag)
+        Assert.Equal(DragDropEffects.Copy, drag.Effect)
+        Return Answering(Sub() Raise(list, "OnDragDrop", drag))
     End Function
 
     ''' <summary>A new empty folder for one test's files.</summary>
