@@ -42,7 +42,7 @@ Public Class MergeTests
                      AddFolder(f, Path.Combine(dir, "top"), False)
                      Assert.Equal({a, b}, Items(f))
                      AddFolder(f, Path.Combine(dir, "top"), True)
-                     Assert.Equal({a, b, b, c}, Items(f).Take(3).Concat(Items(f).Skip(3).OrderBy(Function(s) s)))
+                     Assert.Equal({a, b, b, c}, Items(f).Take(2).Concat(Items(f).Skip(2).OrderBy(Function(s) s)))
                      f.BtnUniteRemoveAllFiles.PerformClick()
                      Assert.Empty(Drop(f.ListBox2, a, b, Path.Combine(dir, "top", "d.doc")))
                      Assert.Equal({"文件已经存在于列表中！"}, Drop(f.ListBox2, a, c))
