@@ -24,21 +24,20 @@ Module Ui
         Return t
     End Function
 
-    ''' <summary>Runs action on the UI thread and rethrows what it threw.</summary>
+    ''' <summary>Runs action on the UI thread and rethrows what it threw; fails when it hangs.</summary>
     Sub Run(action As Action)
         Dim failure As Exception = Nothing
-        Using done As New ManualResetEventSlim()
-            work.Add(Sub()
-                         Try
-                             action()
-                         Catch ex As Exception
-                             failure = ex
-                         Finally
-                             done.Set()
-                         End Try
-                     End Sub)
-            done.Wait()
-        End Using
+        Dim done As New ManualResetEventSlim()
+        work.Add(Sub()
+                     Try
+                         action()
+                     Catch ex As Exception
+                         failure = ex
+                     Finally
+                         done.Set()
+                     End Try
+                 End Sub)
+        If Not done.Wait(TimeSpan.FromMinutes(1)) Then Throw New TimeoutException("The UI thread is still busy after a minute.")
         If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
     End Sub
 
