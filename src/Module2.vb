@@ -167,7 +167,7 @@ Module Module2
                     ' An existing name gets "(2)" before the extension, repeated until the name is
                     ' free: "a_1.txt", then "a_1(2).txt", then "a_1(2)(2).txt".
                     While File.Exists(StrOutputFile)
-                        StrOutputFile = Path.Combine(OutFolder, StrNewFolder, Replace(Path.GetFileName(StrOutputFile), file_extension, "(2)" & file_extension))
+                        StrOutputFile = Left(StrOutputFile, Len(StrOutputFile) - Len(file_extension)) & "(2)" & file_extension
                     End While
                     WriteSplitFile(StrOutputFile, TxtFileType, lineHead, content)
                     iCurrentFileIndex = iCurrentFileIndex + 1
@@ -177,9 +177,9 @@ Module Module2
                     If iNameRule = 4 Then
                         If File.Exists(StrOutputFile) Then
                             Dim contentName As String = GetContentName(StrOutputFile, TxtFileType, iParam)
-                            TmpFile = Replace(StrOutputFile, "~tmp.", contentName & ".")
+                            TmpFile = Path.Combine(Path.GetDirectoryName(StrOutputFile), contentName & file_extension)
                             While File.Exists(TmpFile)
-                                TmpFile = Replace(TmpFile, file_extension, "(2)" & file_extension)
+                                TmpFile = Left(TmpFile, Len(TmpFile) - Len(file_extension)) & "(2)" & file_extension
                             End While
                             File.Move(StrOutputFile, TmpFile)
                         End If
@@ -221,15 +221,18 @@ Module Module2
                 If Not Directory.Exists(lastDirName) Then
                     Directory.CreateDirectory(lastDirName)
                 End If
+                While File.Exists(StrOutputFile)
+                    StrOutputFile = Left(StrOutputFile, Len(StrOutputFile) - Len(file_extension)) & "(2)" & file_extension
+                End While
                 WriteSplitFile(StrOutputFile, TxtFileType, lineHead, content)
                 iCurrentFileIndex = iCurrentFileIndex + 1
             End If
             If iNameRule = 4 Then
                 If File.Exists(StrOutputFile) Then
                     Dim contentName As String = GetContentName(StrOutputFile, TxtFileType, iParam)
-                    TmpFile = Replace(StrOutputFile, "~tmp.", contentName & ".")
+                    TmpFile = Path.Combine(Path.GetDirectoryName(StrOutputFile), contentName & file_extension)
                     While File.Exists(TmpFile)
-                        TmpFile = Replace(TmpFile, file_extension, "(2)" & file_extension)
+                        TmpFile = Left(TmpFile, Len(TmpFile) - Len(file_extension)) & "(2)" & file_extension
                     End While
                     File.Move(StrOutputFile, TmpFile)
                 End If
@@ -299,9 +302,9 @@ Module Module2
                     If iNameRule = 4 Then
                         If File.Exists(StrOutputFile) Then
                             Dim contentName As String = GetContentName(StrOutputFile, TxtFileType, iParam)
-                            TmpFile = Replace(StrOutputFile, "~tmp.", contentName & ".")
+                            TmpFile = Path.Combine(Path.GetDirectoryName(StrOutputFile), contentName & file_extension)
                             While File.Exists(TmpFile)
-                                TmpFile = Replace(TmpFile, file_extension, "(2)" & file_extension)
+                                TmpFile = Left(TmpFile, Len(TmpFile) - Len(file_extension)) & "(2)" & file_extension
                             End While
                             File.Move(StrOutputFile, TmpFile)
                         End If
@@ -332,7 +335,7 @@ Module Module2
                     Directory.CreateDirectory(dirName)
                 End If
                 While File.Exists(StrOutputFile)
-                    StrOutputFile = Path.Combine(OutFolder, StrNewFloder, Replace(Path.GetFileName(StrOutputFile), file_extension, "(2)" & file_extension))
+                    StrOutputFile = Left(StrOutputFile, Len(StrOutputFile) - Len(file_extension)) & "(2)" & file_extension
                 End While
                 outStream = New FileStream(StrOutputFile, FileMode.Create)
                 writer = New StreamWriter(outStream, TxtFileType)
@@ -362,9 +365,9 @@ Module Module2
         If iNameRule = 4 Then
             If File.Exists(StrOutputFile) Then
                 Dim contentName As String = GetContentName(StrOutputFile, TxtFileType, iParam)
-                TmpFile = Replace(StrOutputFile, "~tmp.", contentName & ".")
+                TmpFile = Path.Combine(Path.GetDirectoryName(StrOutputFile), contentName & file_extension)
                 While File.Exists(TmpFile)
-                    TmpFile = Replace(TmpFile, file_extension, "(2)" & file_extension)
+                    TmpFile = Left(TmpFile, Len(TmpFile) - Len(file_extension)) & "(2)" & file_extension
                 End While
                 File.Move(StrOutputFile, TmpFile)
             End If
@@ -437,9 +440,9 @@ Module Module2
                     If iNameRule = 4 Then
                         If File.Exists(StrOutputFile) Then
                             Dim contentName As String = GetContentName(StrOutputFile, TxtFileType, iParam)
-                            TmpFile = Replace(StrOutputFile, "~tmp.", contentName & ".")
+                            TmpFile = Path.Combine(Path.GetDirectoryName(StrOutputFile), contentName & file_extension)
                             While File.Exists(TmpFile)
-                                TmpFile = Replace(TmpFile, file_extension, "(2)" & file_extension)
+                                TmpFile = Left(TmpFile, Len(TmpFile) - Len(file_extension)) & "(2)" & file_extension
                             End While
                             File.Move(StrOutputFile, TmpFile)
                         End If
@@ -470,7 +473,7 @@ Module Module2
                     Directory.CreateDirectory(dirName)
                 End If
                 While File.Exists(StrOutputFile)
-                    StrOutputFile = Path.Combine(OutFolder, StrNewFloder, Replace(Path.GetFileName(StrOutputFile), file_extension, "(2)" & file_extension))
+                    StrOutputFile = Left(StrOutputFile, Len(StrOutputFile) - Len(file_extension)) & "(2)" & file_extension
                 End While
                 outStream = New FileStream(StrOutputFile, FileMode.Create)
                 writer = New StreamWriter(outStream, TxtFileType)
@@ -496,9 +499,9 @@ Module Module2
         If iNameRule = 4 Then
             If File.Exists(StrOutputFile) Then
                 Dim contentName As String = GetContentName(StrOutputFile, TxtFileType, iParam)
-                TmpFile = Replace(StrOutputFile, "~tmp.", contentName & ".")
+                TmpFile = Path.Combine(Path.GetDirectoryName(StrOutputFile), contentName & file_extension)
                 While File.Exists(TmpFile)
-                    TmpFile = Replace(TmpFile, file_extension, "(2)" & file_extension)
+                    TmpFile = Left(TmpFile, Len(TmpFile) - Len(file_extension)) & "(2)" & file_extension
                 End While
                 File.Move(StrOutputFile, TmpFile)
             End If
@@ -603,9 +606,9 @@ Module Module2
             Dim line As String = reader.ReadLine()
             If line IsNot Nothing Then ' Check for null line
                 ' startIndex and endIndex are 1-based and inclusive. Example: 3 and 5 give
-                ' Substring(2, 3), which is characters 3 to 5. Every data line must be at least
-                ' endIndex characters long, or Substring throws.
-                Dim key As String = line.Substring(startIndex - 1, endIndex - startIndex + 1)
+                ' Mid(line, 3, 3), which is characters 3 to 5. A line that ends before endIndex
+                ' gets the shorter key it has, and a blank line the empty key.
+                Dim key As String = Mid(line, startIndex, endIndex - startIndex + 1)
 
                 ' Keys are compared with the default Dictionary comparer, which is ordinal and
                 ' case-sensitive. Every distinct key keeps its own writer open until the input
@@ -639,6 +642,9 @@ Module Module2
                     If Not Directory.Exists(dirName) Then
                         Directory.CreateDirectory(dirName)
                     End If
+                    While File.Exists(filePath)
+                        filePath = Left(filePath, Len(filePath) - Len(file_extension)) & "(2)" & file_extension
+                    End While
                     fileDict(key) = New StreamWriter(filePath, False, TxtFileType)
                     fileDict(key).Write(header)
                     If iNameRule = 4 Then
@@ -663,7 +669,7 @@ Module Module2
                     file_extension = Path.GetExtension(tmpFilePath)
                     Dim newFile As String = Path.Combine(Path.GetDirectoryName(tmpFilePath), contentName & file_extension)
                     While File.Exists(newFile)
-                        newFile = Replace(newFile, file_extension, "(2)" & file_extension)
+                        newFile = Left(newFile, Len(newFile) - Len(file_extension)) & "(2)" & file_extension
                     End While
                     File.Move(tmpFilePath, newFile)
                 End If

@@ -77,7 +77,9 @@ Public Class SplitTests
     <Fact>
     Sub SplitByKeyColumnPutsTheHeaderInEveryFile()
         Dim k As String = Path.Combine(dir, "k.txt"), out = Path.Combine(dir, "out")
-        File.WriteAllLines(k, {"ID,NAME", "AA,1", "BB,2", "AA,3", "CC,4"})
+        File.WriteAllLines(k, {"ID,NAME", "AA,1", "BB,2", "", "AA,3", "C", "CC,4"})
+        Directory.CreateDirectory(out)
+        File.WriteAllText(Path.Combine(out, "k_2.txt"), "earlier")
         WithMain(Sub(f)
                      f.txtSplitColumn1.Text = "1"
                      f.txtSplitColumn2.Text = "2"
@@ -85,9 +87,11 @@ Public Class SplitTests
                      f.ChkOutSubFolder.Checked = False
                      Split(f, f.RbSplitByColumn, f.RbSplitNewFileName1, out, k)
                  End Sub)
-        Assert.Equal({"k_1.txt", "k_2.txt", "k_3.txt"}, Outputs(out))
+        Assert.Equal({"k_1.txt", "k_2(2).txt", "k_2.txt", "k_3.txt", "k_4.txt", "k_5.txt"}, Outputs(out))
         Assert.Equal({"ID,NAME", "AA,1", "AA,3"}, File.ReadAllLines(Path.Combine(out, "k_1.txt")))
-        Assert.Equal({"ID,NAME", "CC,4"}, File.ReadAllLines(Path.Combine(out, "k_3.txt")))
+        ' Lines that end before the key's last character keep what they have of the key.
+        Assert.Equal({"ID,NAME", ""}, File.ReadAllLines(Path.Combine(out, "k_3.txt")))
+        Assert.Equal({"ID,NAME", "CC,4"}, File.ReadAllLines(Path.Combine(out, "k_5.txt")))
     End Sub
 
     <Fact>
@@ -111,13 +115,20 @@ Public Class SplitTests
     <Fact>
     Sub SplitBySizeInKBOrMBRepeatsTheHeaderAndGivesALongLineAPartOfItsOwn()
         Dim sizes As String = Path.Combine(dir, "s.txt"), kb = Path.Combine(dir, "kb"), mb = Path.Combine(dir, "mb")
+        Dim bare As String = Path.Combine(dir, "s"), again = Path.Combine(dir, "again")
         IO.File.WriteAllLines(sizes, {"HEAD", New String("x"c, 600), New String("y"c, 300), New String("z"c, 2000), "end"})
+        File.Copy(sizes, bare)
         WithMain(Sub(f)
                      f.txtSplitMaxSize.Text = "1"
                      f.txtHeader.Text = "1"
                      f.ChkOutSubFolder.Checked = False
                      f.CmbSplitSizeUnit.SelectedIndex = 0
                      Split(f, f.RbSplitByFileSize, f.RbSplitNewFileName1, kb, sizes)
+                     ' A source without extension, split twice into one folder, keeps the first run's parts.
+                     f.ListBox1.Items.Clear()
+                     Split(f, f.RbSplitByFileSize, f.RbSplitNewFileName1, again, bare)
+                     Split(f, f.RbSplitByFileSize, f.RbSplitNewFileName1, again)
+                     f.ListBox1.Items.Clear()
                      f.CmbSplitSizeUnit.SelectedIndex = 1
                      Split(f, f.RbSplitByFileSize, f.RbSplitNewFileName1, mb, sizes)
                  End Sub)
@@ -125,6 +136,8 @@ Public Class SplitTests
         Assert.Equal({"HEAD", New String("x"c, 600), New String("y"c, 300)}, File.ReadAllLines(Path.Combine(kb, "s_1.txt")))
         Assert.Equal({"HEAD", New String("z"c, 2000)}, File.ReadAllLines(Path.Combine(kb, "s_2.txt")))
         Assert.Equal({"s_1.txt"}, Outputs(mb))
+        Assert.Equal({"s_1", "s_1(2)", "s_2", "s_2(2)", "s_3", "s_3(2)"}, Outputs(again))
+        Assert.Equal({"HEAD", "end"}, File.ReadAllLines(Path.Combine(again, "s_3(2)")))
     End Sub
 
     <Fact>
@@ -163,7 +176,9 @@ Public Class SplitTests
     <Fact>
     Sub ContentNamesTakeTheFirstCharactersOfEachNewFile()
         Dim named As String = Path.Combine(dir, "c.txt"), out = Path.Combine(dir, "out")
+        Dim bare As String = Path.Combine(dir, "c"), bareOut = Path.Combine(dir, "bare")
         IO.File.WriteAllLines(named, {"AB1", "AB2", "CD3"})
+        File.Copy(named, bare)
         WithMain(Sub(f)
                      f.txtSplitLinesCount.Text = "1"
                      f.txtHeader.Text = "0"
@@ -173,8 +188,11 @@ Public Class SplitTests
                      f.txtSplitNewFileName4.Text = "2"
                      f.ListBox1.Items.Clear()
                      Split(f, f.RbSplitByLinesCount, f.RbSplitNewFileName4, out, named)
+                     f.ListBox1.Items.Clear()
+                     Split(f, f.RbSplitByLinesCount, f.RbSplitNewFileName4, bareOut, bare)
                  End Sub)
         Assert.Equal({"AB(2).txt", "AB.txt", "CD.txt"}, Outputs(out))
+        Assert.Equal({"AB", "AB(2)", "CD"}, Outputs(bareOut))
         Assert.Equal({"AB2"}, File.ReadAllLines(Path.Combine(out, "AB(2).txt")))
     End Sub
 
