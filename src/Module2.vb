@@ -33,7 +33,7 @@ Module Module2
         ' than 3 bytes from indexing past the end.
         If fileData1.Length > 2 AndAlso fileData1(0) = &HEF AndAlso fileData1(1) = &HBB AndAlso fileData1(2) = &HBF Then
             tv = System.Text.Encoding.UTF8
-        ElseIf fileData1.Length > 2 AndAlso fileData1(0) = &HFE AndAlso fileData1(1) = &HFF AndAlso fileData1(2) = &H0 Then
+        ElseIf fileData1.Length > 2 AndAlso fileData1(0) = &HFE AndAlso fileData1(1) = &HFF Then
             tv = System.Text.Encoding.BigEndianUnicode
         ElseIf fileData1.Length > 2 AndAlso fileData1(0) = &HFF AndAlso fileData1(1) = &HFE Then
             tv = System.Text.Encoding.Unicode
@@ -88,13 +88,13 @@ Module Module2
     Function SplitTXTFileBySize(ByVal StrInputFile As String, KB As Integer, iHeadCount As Integer, OutFolder As String,
                                 iNameRule As Integer, bCreateSubFolder As Boolean, Optional iParam As Integer = 0,
                                 Optional iParam2 As Integer = 0)
-        ' KB above 2097151 overflows Integer here. Example: KB = 500 gives 512000 bytes.
-        Dim maxSize As Integer = KB * 1024
+        ' Long, so that parts of 2 GB and more don't overflow. Example: KB = 500 gives 512000 bytes.
+        Dim maxSize As Long = KB * 1024L
         Dim lineHead As New List(Of String)()
         Dim currentIndex As Integer = 1
         Dim content As New List(Of String)()
         Dim StrOutputFile As String
-        Dim currentSize As Integer
+        Dim currentSize As Long
         Dim StrNewFile As String = ""
         Dim TxtFileType As Encoding
         Dim iHeadSize As Integer

@@ -16,6 +16,7 @@ Public Class ModuleTests
         Assert.Same(Encoding.UTF8, Detect(Encoding.UTF8.GetBytes("ID,名称")))
         Assert.Same(Encoding.Unicode, Detect(Encoding.Unicode.GetPreamble().Concat(Encoding.Unicode.GetBytes("ID,名称")).ToArray()))
         Assert.Same(Encoding.BigEndianUnicode, Detect(Encoding.BigEndianUnicode.GetPreamble().Concat(Encoding.BigEndianUnicode.GetBytes("ID,名称")).ToArray()))
+        Assert.Same(Encoding.BigEndianUnicode, Detect(Encoding.BigEndianUnicode.GetPreamble().Concat(Encoding.BigEndianUnicode.GetBytes("名称,ID")).ToArray()))
         Assert.Same(Encoding.Default, Detect({&H49, &H44, &HC3, &HFB, &HB3, &HC6}))
         ' A UTF-8 file longer than the 100K sample whose cut falls inside a character is still UTF-8.
         Assert.Same(Encoding.UTF8, Detect(Encoding.UTF8.GetBytes("a" & New String("名"c, 40000))))

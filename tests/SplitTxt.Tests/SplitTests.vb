@@ -130,6 +130,7 @@ Public Class SplitTests
                      Split(f, f.RbSplitByFileSize, f.RbSplitNewFileName1, again)
                      f.ListBox1.Items.Clear()
                      f.CmbSplitSizeUnit.SelectedIndex = 1
+                     f.txtSplitMaxSize.Text = "4000"
                      Split(f, f.RbSplitByFileSize, f.RbSplitNewFileName1, mb, sizes)
                  End Sub)
         Assert.Equal({"s_1.txt", "s_2.txt", "s_3.txt"}, Outputs(kb))
