@@ -83,17 +83,14 @@ Module Ui
         CType(dialog.AcceptButton, Button).PerformClick()
     End Sub
 
-    ''' <summary>Opens Form1's default instance as the program starts it, closing the trial dialog.</summary>
-    Function OpenMain() As SplitTxt.Form1
-        Dim main As SplitTxt.Form1 = SplitTxt.My.MyProject.Forms.Form1
-        Answering(Sub() main.Show())
-        Return main
-    End Function
-
-    ''' <summary>Runs test on the UI thread against a freshly started main window, then closes it.</summary>
+    ''' <summary>
+    ''' Runs test on the UI thread against Form1's default instance, started as the program starts
+    ''' it with the trial dialog closed, then closes it.
+    ''' </summary>
     Sub WithMain(test As Action(Of SplitTxt.Form1))
         Run(Sub()
-                Dim main = OpenMain()
+                Dim main As SplitTxt.Form1 = SplitTxt.My.MyProject.Forms.Form1
+                Answering(Sub() main.Show())
                 Try
                     test(main)
                 Finally
