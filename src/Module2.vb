@@ -266,7 +266,7 @@ Module Module2
         Dim StrNewFile As String = ""
         Dim header As String = ""
         Dim TxtFileType As Encoding
-        Dim StrNewFloder As String = ""
+        Dim StrNewFolder As String = ""
         Dim file_extension As String
         Dim TmpFile As String
         If Not File.Exists(StrInputFile) Then
@@ -279,7 +279,7 @@ Module Module2
         file_extension = Path.GetExtension(StrInputFile)
         '创建子目录
         If bCreateSubFolder Then
-            StrNewFloder = Path.GetFileNameWithoutExtension(StrInputFile)
+            StrNewFolder = Path.GetFileNameWithoutExtension(StrInputFile)
         End If
         '将文件头部分直接写入新文件
         For i As Integer = 1 To iHeadCount
@@ -329,7 +329,7 @@ Module Module2
                     StrNewFile = "~tmp" & file_extension
                 End If
 
-                StrOutputFile = Path.Combine(OutFolder, StrNewFloder, StrNewFile)
+                StrOutputFile = Path.Combine(OutFolder, StrNewFolder, StrNewFile)
                 Dim dirName = Path.GetDirectoryName(StrOutputFile)
                 If Not Directory.Exists(dirName) Then
                     Directory.CreateDirectory(dirName)
@@ -402,7 +402,7 @@ Module Module2
         Dim m As Integer
         Dim header As String = ""
         Dim TxtFileType As Encoding
-        Dim StrNewFloder As String = ""
+        Dim StrNewFolder As String = ""
         Dim file_extension As String
         Dim TmpFile As String
         If Not File.Exists(StrInputFile) Then
@@ -423,7 +423,7 @@ Module Module2
         file_extension = Path.GetExtension(StrInputFile)
         '创建子目录
         If bCreateSubFolder Then
-            StrNewFloder = Path.GetFileNameWithoutExtension(StrInputFile)
+            StrNewFolder = Path.GetFileNameWithoutExtension(StrInputFile)
         End If
         '将文件头部分直接写入新文件
         For i = 1 To iHeadCount
@@ -467,7 +467,7 @@ Module Module2
                     StrNewFile = "~tmp" & file_extension
                 End If
 
-                StrOutputFile = Path.Combine(OutFolder, StrNewFloder, StrNewFile)
+                StrOutputFile = Path.Combine(OutFolder, StrNewFolder, StrNewFile)
                 Dim dirName = Path.GetDirectoryName(StrOutputFile)
                 If Not Directory.Exists(dirName) Then
                     Directory.CreateDirectory(dirName)
