@@ -81,13 +81,13 @@ Module Module2
     ''' <param name="OutFolder"></param>
     ''' <param name="iNameRule"></param>
     ''' <param name="bCreateSubFolder"></param>
-    ''' <param name="iParam"></param>
-    ''' <param name="iParam2"></param>
+    ''' <param name="iDigits"></param>
+    ''' <param name="iFileCount"></param>
     ''' <returns></returns>
     ''' <remarks></remarks>
     Function SplitTXTFileBySize(ByVal StrInputFile As String, KB As Integer, iHeadCount As Integer, OutFolder As String,
-                                iNameRule As Integer, bCreateSubFolder As Boolean, Optional iParam As Integer = 0,
-                                Optional iParam2 As Integer = 0)
+                                iNameRule As Integer, bCreateSubFolder As Boolean, Optional iDigits As Integer = 0,
+                                Optional iFileCount As Integer = 0)
         ' Long, so that parts of 2 GB and more don't overflow. Example: KB = 500 gives 512000 bytes.
         Dim maxSize As Long = KB * 1024L
         Dim lineHead As New List(Of String)()
@@ -140,22 +140,22 @@ Module Module2
                         If bCreateSubFolder Then
                             StrNewFile = iCurrentFileIndex & file_extension
                         Else
-                            StrNewFile = (iCurrentFileIndex + iParam2) & file_extension
+                            StrNewFile = (iCurrentFileIndex + iFileCount) & file_extension
                         End If
                     ElseIf iNameRule = 3 Then
                         If bCreateSubFolder Then
-                            ' This zero-pads the index to iParam digits. Example: iParam = 4 and
+                            ' This zero-pads the index to iDigits digits. Example: iDigits = 4 and
                             ' index 7 give "00007", and the right 4 characters are "0007".
-                            StrNewFile = Right(New String("0", iParam) & iCurrentFileIndex, iParam) & file_extension
+                            StrNewFile = Right(New String("0", iDigits) & iCurrentFileIndex, iDigits) & file_extension
                         Else
                             ' + binds tighter than &, so the offset is added before padding.
-                            ' Example: iParam = 3, index 2 and iParam2 = 10 give "012". The
-                            ' iParam2 offset applies only when no subfolder is made.
-                            StrNewFile = Right(New String("0", iParam) & iCurrentFileIndex + iParam2, iParam) & file_extension
+                            ' Example: iDigits = 3, index 2 and iFileCount = 10 give "012". The
+                            ' iFileCount offset applies only when no subfolder is made.
+                            StrNewFile = Right(New String("0", iDigits) & iCurrentFileIndex + iFileCount, iDigits) & file_extension
                         End If
                     ElseIf iNameRule = 4 Then
                         ' Rule 4 writes the part under a fixed temporary name, then renames it
-                        ' after the first iParam characters of its content.
+                        ' after the first iDigits characters of its content.
                         StrNewFile = "~tmp" & file_extension
                     End If
 
@@ -176,7 +176,7 @@ Module Module2
                     ' the file, so GetContentName can read it and File.Move can move it.
                     If iNameRule = 4 Then
                         If File.Exists(StrOutputFile) Then
-                            Dim contentName As String = GetContentName(StrOutputFile, TxtFileType, iParam)
+                            Dim contentName As String = GetContentName(StrOutputFile, TxtFileType, iDigits)
                             TmpFile = Path.Combine(Path.GetDirectoryName(StrOutputFile), contentName & file_extension)
                             While File.Exists(TmpFile)
                                 TmpFile = Left(TmpFile, Len(TmpFile) - Len(file_extension)) & "(2)" & file_extension
@@ -204,13 +204,13 @@ Module Module2
                     If bCreateSubFolder Then
                         StrNewFile = iCurrentFileIndex & file_extension
                     Else
-                        StrNewFile = (iCurrentFileIndex + iParam2) & file_extension
+                        StrNewFile = (iCurrentFileIndex + iFileCount) & file_extension
                     End If
                 ElseIf iNameRule = 3 Then
                     If bCreateSubFolder Then
-                        StrNewFile = Right(New String("0", iParam) & iCurrentFileIndex, iParam) & file_extension
+                        StrNewFile = Right(New String("0", iDigits) & iCurrentFileIndex, iDigits) & file_extension
                     Else
-                        StrNewFile = Right(New String("0", iParam) & iCurrentFileIndex + iParam2, iParam) & file_extension
+                        StrNewFile = Right(New String("0", iDigits) & iCurrentFileIndex + iFileCount, iDigits) & file_extension
                     End If
                 ElseIf iNameRule = 4 Then
                     StrNewFile = "~tmp" & file_extension
@@ -229,7 +229,7 @@ Module Module2
             End If
             If iNameRule = 4 Then
                 If File.Exists(StrOutputFile) Then
-                    Dim contentName As String = GetContentName(StrOutputFile, TxtFileType, iParam)
+                    Dim contentName As String = GetContentName(StrOutputFile, TxtFileType, iDigits)
                     TmpFile = Path.Combine(Path.GetDirectoryName(StrOutputFile), contentName & file_extension)
                     While File.Exists(TmpFile)
                         TmpFile = Left(TmpFile, Len(TmpFile) - Len(file_extension)) & "(2)" & file_extension
@@ -250,13 +250,13 @@ Module Module2
     ''' <param name="OutFolder"></param>
     ''' <param name="iNameRule"></param>
     ''' <param name="bCreateSubFolder"></param>
-    ''' <param name="iParam"></param>
-    ''' <param name="iParam2"></param>
+    ''' <param name="iDigits"></param>
+    ''' <param name="iFileCount"></param>
     ''' <returns></returns>
     ''' <remarks></remarks>
     Function splitTXTFileByLinesCount(ByVal StrInputFile As String, iLines As Integer, iHeadCount As Integer,
                              OutFolder As String, iNameRule As Integer, bCreateSubFolder As Boolean,
-                                      Optional iParam As Integer = 0, Optional iParam2 As Integer = 0)
+                                      Optional iDigits As Integer = 0, Optional iFileCount As Integer = 0)
         Dim outStream As FileStream = Nothing
         Dim writer As StreamWriter = Nothing
         Dim copyNumber As Integer = 1
@@ -301,7 +301,7 @@ Module Module2
                     outStream.Close()
                     If iNameRule = 4 Then
                         If File.Exists(StrOutputFile) Then
-                            Dim contentName As String = GetContentName(StrOutputFile, TxtFileType, iParam)
+                            Dim contentName As String = GetContentName(StrOutputFile, TxtFileType, iDigits)
                             TmpFile = Path.Combine(Path.GetDirectoryName(StrOutputFile), contentName & file_extension)
                             While File.Exists(TmpFile)
                                 TmpFile = Left(TmpFile, Len(TmpFile) - Len(file_extension)) & "(2)" & file_extension
@@ -317,13 +317,13 @@ Module Module2
                     If bCreateSubFolder Then
                         StrNewFile = copyNumber & file_extension
                     Else
-                        StrNewFile = (copyNumber + iParam2) & file_extension
+                        StrNewFile = (copyNumber + iFileCount) & file_extension
                     End If
                 ElseIf iNameRule = 3 Then
                     If bCreateSubFolder Then
-                        StrNewFile = Right(New String("0", iParam) & copyNumber, iParam) & file_extension
+                        StrNewFile = Right(New String("0", iDigits) & copyNumber, iDigits) & file_extension
                     Else
-                        StrNewFile = Right(New String("0", iParam) & copyNumber + iParam2, iParam) & file_extension
+                        StrNewFile = Right(New String("0", iDigits) & copyNumber + iFileCount, iDigits) & file_extension
                     End If
                 ElseIf iNameRule = 4 Then
                     StrNewFile = "~tmp" & file_extension
@@ -364,7 +364,7 @@ Module Module2
         ' top of the loop.
         If iNameRule = 4 Then
             If File.Exists(StrOutputFile) Then
-                Dim contentName As String = GetContentName(StrOutputFile, TxtFileType, iParam)
+                Dim contentName As String = GetContentName(StrOutputFile, TxtFileType, iDigits)
                 TmpFile = Path.Combine(Path.GetDirectoryName(StrOutputFile), contentName & file_extension)
                 While File.Exists(TmpFile)
                     TmpFile = Left(TmpFile, Len(TmpFile) - Len(file_extension)) & "(2)" & file_extension
@@ -384,13 +384,13 @@ Module Module2
     ''' <param name="OutFolder">输出子目录</param>
     ''' <param name="iNameRule">命名规则</param>
     ''' <param name="bCreateSubFolder">是否创建子目录</param>
-    ''' <param name="iParam"></param>
-    ''' <param name="iParam2"></param>
+    ''' <param name="iDigits"></param>
+    ''' <param name="iFileCount"></param>
     ''' <returns></returns>
     ''' <remarks></remarks>
     Function splitTXTFileByFileCount(ByVal StrInputFile As String, iCopies As Integer, iHeadCount As Integer,
                              OutFolder As String, iNameRule As Integer, bCreateSubFolder As Boolean,
-                                     Optional iParam As Integer = 0, Optional iParam2 As Integer = 0)
+                                     Optional iDigits As Integer = 0, Optional iFileCount As Integer = 0)
         Dim outStream As FileStream = Nothing
         Dim writer As StreamWriter = Nothing
         Dim copyNumber As Integer = 1
@@ -439,7 +439,7 @@ Module Module2
                     outStream.Close()
                     If iNameRule = 4 Then
                         If File.Exists(StrOutputFile) Then
-                            Dim contentName As String = GetContentName(StrOutputFile, TxtFileType, iParam)
+                            Dim contentName As String = GetContentName(StrOutputFile, TxtFileType, iDigits)
                             TmpFile = Path.Combine(Path.GetDirectoryName(StrOutputFile), contentName & file_extension)
                             While File.Exists(TmpFile)
                                 TmpFile = Left(TmpFile, Len(TmpFile) - Len(file_extension)) & "(2)" & file_extension
@@ -455,13 +455,13 @@ Module Module2
                     If bCreateSubFolder Then
                         StrNewFile = copyNumber & file_extension
                     Else
-                        StrNewFile = (copyNumber + iParam2) & file_extension
+                        StrNewFile = (copyNumber + iFileCount) & file_extension
                     End If
                 ElseIf iNameRule = 3 Then
                     If bCreateSubFolder Then
-                        StrNewFile = Right(New String("0", iParam) & copyNumber, iParam) & file_extension
+                        StrNewFile = Right(New String("0", iDigits) & copyNumber, iDigits) & file_extension
                     Else
-                        StrNewFile = Right(New String("0", iParam) & copyNumber + iParam2, iParam) & file_extension
+                        StrNewFile = Right(New String("0", iDigits) & copyNumber + iFileCount, iDigits) & file_extension
                     End If
                 ElseIf iNameRule = 4 Then
                     StrNewFile = "~tmp" & file_extension
@@ -498,7 +498,7 @@ Module Module2
         End If
         If iNameRule = 4 Then
             If File.Exists(StrOutputFile) Then
-                Dim contentName As String = GetContentName(StrOutputFile, TxtFileType, iParam)
+                Dim contentName As String = GetContentName(StrOutputFile, TxtFileType, iDigits)
                 TmpFile = Path.Combine(Path.GetDirectoryName(StrOutputFile), contentName & file_extension)
                 While File.Exists(TmpFile)
                     TmpFile = Left(TmpFile, Len(TmpFile) - Len(file_extension)) & "(2)" & file_extension
@@ -559,14 +559,14 @@ Module Module2
     ''' <param name="OutFolder">输出子目录</param>
     ''' <param name="iNameRule">命名规则</param>
     ''' <param name="bCreateSubFolder">是否创建子目录</param>
-    ''' <param name="iParam">预留参数</param>
-    ''' <param name="iParam2">预留参数</param>
+    ''' <param name="iDigits">序号位数或文件名字符数</param>
+    ''' <param name="iFileCount">之前已生成的文件数</param>
     ''' <returns></returns>
     ''' <remarks></remarks>
     '如果起止位置的字符串相同属于同一个分类,生成txt格式的多个文件
     Function splitTXTFileByChar(ByVal StrInputFile As String, startIndex As Integer, endIndex As Integer, iHeadCount As Integer,
                              OutFolder As String, iNameRule As Integer, bCreateSubFolder As Boolean,
-                                Optional iParam As Integer = 0, Optional iParam2 As Integer = 0)
+                                Optional iDigits As Integer = 0, Optional iFileCount As Integer = 0)
         Dim currentFile As FileStream
         Dim copyNumber As Integer = 1
         Dim lineNumber As Integer
@@ -621,13 +621,13 @@ Module Module2
                         If bCreateSubFolder Then
                             filename = copyNumber & file_extension
                         Else
-                            filename = (copyNumber + iParam2) & file_extension
+                            filename = (copyNumber + iFileCount) & file_extension
                         End If
                     ElseIf iNameRule = 3 Then
                         If bCreateSubFolder Then
-                            filename = Right(New String("0", iParam) & copyNumber, iParam) & file_extension
+                            filename = Right(New String("0", iDigits) & copyNumber, iDigits) & file_extension
                         Else
-                            filename = Right(New String("0", iParam) & copyNumber + iParam2, iParam) & file_extension
+                            filename = Right(New String("0", iDigits) & copyNumber + iFileCount, iDigits) & file_extension
                         End If
                     ElseIf iNameRule = 4 Then
                         ' The temporary name carries copyNumber so that parts open at the same
@@ -665,7 +665,7 @@ Module Module2
         If iNameRule = 4 Then
             For Each tmpFilePath In StrFiles
                 If File.Exists(tmpFilePath) Then
-                    Dim contentName = GetContentName(tmpFilePath, TxtFileType, iParam)
+                    Dim contentName = GetContentName(tmpFilePath, TxtFileType, iDigits)
                     file_extension = Path.GetExtension(tmpFilePath)
                     Dim newFile As String = Path.Combine(Path.GetDirectoryName(tmpFilePath), contentName & file_extension)
                     While File.Exists(newFile)
