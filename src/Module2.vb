@@ -3,17 +3,9 @@ Imports System.Text
 Module Module2
 
     Function GetTXTFileType(fName As String) As System.Text.Encoding
-        Dim swapFlag As Boolean
         Dim fs As FileStream
         Dim br As BinaryReader
         Dim tv As System.Text.Encoding
-
-        ' UTF-16LE BOM
-        Dim UTF_16LE() As Byte = New Byte(2) {&HFF, &HFE, &H41}
-        ' UTF-16BE BOM
-        Dim UTF_16BE() As Byte = New Byte(2) {&HFE, &HFF, &H0}
-        ' UTF-8 BOM
-        Dim UTF_8() As Byte = New Byte(2) {&HEF, &HBB, &HBF}
 
         tv = System.Text.Encoding.Default
         fs = New FileStream(fName, FileMode.Open, FileAccess.Read)
@@ -28,7 +20,6 @@ Module Module2
         Dim fileData3() As Byte = br.ReadBytes(1024 * 100 - 2) '读取前100K-2字节
         fs.Seek(0, SeekOrigin.Begin)
         Dim fileData4() As Byte = br.ReadBytes(1024 * 100 - 3) '读取前100K-3字节
-        swapFlag = True
         ' BOMs are tested before the strict UTF-8 decode. The Length > 2 test keeps files shorter
         ' than 3 bytes from indexing past the end.
         If fileData1.Length > 2 AndAlso fileData1(0) = &HEF AndAlso fileData1(1) = &HBB AndAlso fileData1(2) = &HBF Then
@@ -39,14 +30,11 @@ Module Module2
             tv = System.Text.Encoding.Unicode
         ElseIf IsFileUTF8Encoded(fileData1) Then
             tv = System.Text.Encoding.UTF8
-            swapFlag = False
-        ElseIf swapFlag AndAlso IsFileUTF8Encoded(fileData2) Then
+        ElseIf IsFileUTF8Encoded(fileData2) Then
             tv = System.Text.Encoding.UTF8
-            swapFlag = False
-        ElseIf swapFlag AndAlso IsFileUTF8Encoded(fileData3) Then
+        ElseIf IsFileUTF8Encoded(fileData3) Then
             tv = System.Text.Encoding.UTF8
-            swapFlag = False
-        ElseIf swapFlag AndAlso IsFileUTF8Encoded(fileData4) Then
+        ElseIf IsFileUTF8Encoded(fileData4) Then
             tv = System.Text.Encoding.UTF8
         Else
             ' Data that fails every check is read with Encoding.Default, the system ANSI code
@@ -91,7 +79,6 @@ Module Module2
         ' Long, so that parts of 2 GB and more don't overflow. Example: KB = 500 gives 512000 bytes.
         Dim maxSize As Long = KB * 1024L
         Dim lineHead As New List(Of String)()
-        Dim currentIndex As Integer = 1
         Dim content As New List(Of String)()
         Dim StrOutputFile As String
         Dim currentSize As Long
@@ -187,7 +174,6 @@ Module Module2
                     End If
 
 
-                    currentIndex += 1
                     ' Each part starts at the header size because the header lines are repeated in
                     ' every part and count toward the limit.
                     currentSize = iHeadSize
@@ -261,7 +247,6 @@ Module Module2
         Dim writer As StreamWriter = Nothing
         Dim copyNumber As Integer = 1
         Dim lineNumber As Integer
-        Dim line As String
         Dim StrOutputFile As String
         Dim StrNewFile As String = ""
         Dim header As String = ""
@@ -394,7 +379,6 @@ Module Module2
         Dim outStream As FileStream = Nothing
         Dim writer As StreamWriter = Nothing
         Dim copyNumber As Integer = 1
-        Dim lineNumber As Integer
         Dim maxLinesPerCopy As Integer
         Dim StrOutputFile As String
         Dim StrNewFile As String = ""
@@ -567,18 +551,13 @@ Module Module2
     Function splitTXTFileByChar(ByVal StrInputFile As String, startIndex As Integer, endIndex As Integer, iHeadCount As Integer,
                              OutFolder As String, iNameRule As Integer, bCreateSubFolder As Boolean,
                                 Optional iDigits As Integer = 0, Optional iFileCount As Integer = 0)
-        Dim currentFile As FileStream
         Dim copyNumber As Integer = 1
-        Dim lineNumber As Integer
         Dim i As Integer
-        Dim m As Integer
         Dim header As String = ""
         Dim TxtFileType As Encoding
         Dim file_extension As String
-        Dim StrLine As String
         Dim StrFiles As List(Of String)
         Dim filename As String = ""
-        Dim fullname As String
         Dim SubFolderName As String = ""
         If Not File.Exists(StrInputFile) Then
             MsgBox("文件" & StrInputFile & "不存在！", vbInformation, "TXT文件拆分合并工具")
@@ -587,8 +566,6 @@ Module Module2
         TxtFileType = GetTXTFileType(StrInputFile)
 
         Dim reader As New StreamReader(StrInputFile, TxtFileType)
-
-        currentFile = Nothing
 
         file_extension = Path.GetExtension(StrInputFile)
         StrFiles = New List(Of String)
