@@ -23,8 +23,8 @@ Public Class Form1
         If openFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
             Dim i As Integer = 0
             For i = 0 To openFileDialog1.FileNames.Length - 1
-                If Not ListBox1.Items.Contains(openFileDialog1.FileNames(i).ToString) Then
-                    ListBox1.Items.Add(openFileDialog1.FileNames(i).ToString)
+                If Not ListBox1.Items.Contains(openFileDialog1.FileNames(i)) Then
+                    ListBox1.Items.Add(openFileDialog1.FileNames(i))
                 End If
             Next
         End If
@@ -50,8 +50,8 @@ Public Class Form1
         If openFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
             Dim i As Integer = 0
             For i = 0 To openFileDialog1.FileNames.Length - 1
-                If Not ListBox2.Items.Contains(openFileDialog1.FileNames(i).ToString) Then
-                    ListBox2.Items.Add(openFileDialog1.FileNames(i).ToString)
+                If Not ListBox2.Items.Contains(openFileDialog1.FileNames(i)) Then
+                    ListBox2.Items.Add(openFileDialog1.FileNames(i))
                 End If
             Next
         End If
